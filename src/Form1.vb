@@ -113,11 +113,6 @@ Public Class Form1
         End If
         LoadSettings()
         If CommandArgs = "-start" Then
-            ' Minimizing with the taskbar button turned off leaves the tray icon as the only way
-            ' back to the window.
-            Me.ShowInTaskbar = True
-            Me.WindowState = FormWindowState.Minimized
-            Me.ShowInTaskbar = False
             FileSystemWatcher1.Path = OriginalFolder
             FileSystemWatcher1.EnableRaisingEvents = True
         ElseIf CommandArgs = "-toolbar" Or CommandArgs = "-toolbar2" Or CommandArgs = "-toolbar3" Or CommandArgs = "-toolbar4" Then
@@ -140,9 +135,6 @@ Public Class Form1
                     TargetFolder = ToolbarFolder4
                 End If
                 OriginalFolder = System.Environment.GetFolderPath(Environment.SpecialFolder.DesktopDirectory)
-                Me.ShowInTaskbar = True
-                Me.WindowState = FormWindowState.Minimized
-                Me.ShowInTaskbar = False
                 TrayIcon.Text = "Going to Replace Toolbar shortcut"
                 ' The watcher is armed before the installer starts, so the shortcut the installer
                 ' creates is caught.
@@ -169,9 +161,6 @@ Public Class Form1
             If InstallLocation <> "" Then
                 TargetFolder = ObjectSettings
                 OriginalFolder = System.Environment.GetFolderPath(Environment.SpecialFolder.DesktopDirectory)
-                Me.ShowInTaskbar = True
-                Me.WindowState = FormWindowState.Minimized
-                Me.ShowInTaskbar = False
                 TrayIcon.Text = "Going to Replace ObjectDesktop shortcut"
                 FileSystemWatcher1.Path = OriginalFolder
                 FileSystemWatcher1.EnableRaisingEvents = True
@@ -186,6 +175,16 @@ Public Class Form1
                 MsgBox("Couldn't Application Location")
                 TerminateMe()
             End If
+        End If
+    End Sub
+
+    Private Sub Form1_Shown(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Shown
+        If CommandArgs = "-start" Or CommandArgs = "-object" Or CommandArgs = "-toolbar" Or CommandArgs = "-toolbar2" Or CommandArgs = "-toolbar3" Or CommandArgs = "-toolbar4" Then
+            ' Minimizing with the taskbar button turned off leaves the tray icon as the only way
+            ' back to the window.
+            Me.ShowInTaskbar = True
+            Me.WindowState = FormWindowState.Minimized
+            Me.ShowInTaskbar = False
         End If
     End Sub
 
