@@ -58,6 +58,7 @@ Public Class ProgramRun
     ''' </summary>
     Public Sub Answer()
         Dim Id As String = WaitWindow("ShortcutOrganizer")
+        If Id = "" Then Exit Sub
         For i As Integer = 1 To 10
             XDo("key Return")
             For Wait As Integer = 1 To 15
