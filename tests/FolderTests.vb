@@ -36,6 +36,25 @@ Public Class FolderTests
     End Sub
 
     <Fact>
+    Public Sub ObjectDesktopSettingsShowsTheCurrentFileThenSavesTheChosenOne()
+        Using Run As New ProgramRun
+            Dim Theme As String = Path.Combine(Run.Root, "CurrentTheme.ini")
+            File.WriteAllText(Theme, "[Item0]")
+            Run.WriteSettings("", "", "/old/CurrentTheme.ini", "", "", "", "")
+            Run.Start("")
+            Run.Answer()
+            Run.Click("Object Desktop Settings")
+            Assert.NotEqual("", ProgramRun.WaitWindow("ShortcutOrganizer"))
+            Run.Answer()
+            ProgramRun.WaitWindow("Object Desktop Theme Location:")
+            Threading.Thread.Sleep(1000)
+            ProgramRun.XDo("type " & Theme)
+            ProgramRun.XDo("key Return")
+            Assert.True(ProgramRun.WaitFor(Function() File.ReadAllLines(Path.Combine(Run.AppDir, "shortcut.ini"))(2) = Theme))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub StartButtonMovesANewFile()
         Using Run As New ProgramRun
             Dim Original As String = NewFolder(Run, "original")
