@@ -18,10 +18,13 @@ Public Class MyApplication
     End Sub
 
     Public Sub New()
-        Dim StartForm As New Form1
-        AddHandler StartForm.switchTo, AddressOf SwitchForm
-        MainForm = StartForm
+        MainForm = NewForm1()
     End Sub
+
+    Private Function NewForm1() As Form1
+        NewForm1 = New Form1
+        AddHandler NewForm1.switchTo, AddressOf SwitchForm
+    End Function
 
     Private Sub SwitchForm(ByVal sender As Form, ByVal formName As MyForms)
         If formName = MyForms.form4 Then
@@ -29,9 +32,7 @@ Public Class MyApplication
             AddHandler NewForm.switchTo, AddressOf SwitchForm
             MainForm = NewForm
         Else
-            Dim NewForm As New Form1
-            AddHandler NewForm.switchTo, AddressOf SwitchForm
-            MainForm = NewForm
+            MainForm = NewForm1()
         End If
         MainForm.Show()
         sender.Close()
