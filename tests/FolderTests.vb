@@ -20,6 +20,14 @@ Public Class FolderTests
         Return Installer
     End Function
 
+    ''' <summary>Puts a.txt into the original folder whole and waits until it has moved to the target.</summary>
+    Private Sub AssertNewFileMoves(ByVal Run As ProgramRun, ByVal Original As String, ByVal Target As String)
+        File.WriteAllText(Path.Combine(Run.Root, "a.txt"), "moved")
+        File.Move(Path.Combine(Run.Root, "a.txt"), Path.Combine(Original, "a.txt"))
+        Assert.True(ProgramRun.WaitFor(Function() File.Exists(Path.Combine(Target, "a.txt")) And Not File.Exists(Path.Combine(Original, "a.txt"))))
+        Assert.Equal("moved", File.ReadAllText(Path.Combine(Target, "a.txt")))
+    End Sub
+
     <Fact>
     Public Sub DesktopButtonSavesTheOriginalFolderAndExitEnds()
         Using Run As New ProgramRun
@@ -64,10 +72,7 @@ Public Class FolderTests
             Run.Answer()
             Run.Click("Start")
             Threading.Thread.Sleep(1000)
-            File.WriteAllText(Path.Combine(Run.Root, "a.txt"), "moved")
-            File.Move(Path.Combine(Run.Root, "a.txt"), Path.Combine(Original, "a.txt"))
-            Assert.True(ProgramRun.WaitFor(Function() File.Exists(Path.Combine(Target, "a.txt")) And Not File.Exists(Path.Combine(Original, "a.txt"))))
-            Assert.Equal("moved", File.ReadAllText(Path.Combine(Target, "a.txt")))
+            AssertNewFileMoves(Run, Original, Target)
         End Using
     End Sub
 
@@ -80,9 +85,7 @@ Public Class FolderTests
             Run.Start("-start")
             Run.Answer()
             ProgramRun.WaitWindow("Folder/Shortcut Organizer")
-            File.WriteAllText(Path.Combine(Run.Root, "a.txt"), "moved")
-            File.Move(Path.Combine(Run.Root, "a.txt"), Path.Combine(Original, "a.txt"))
-            Assert.True(ProgramRun.WaitFor(Function() File.Exists(Path.Combine(Target, "a.txt")) And Not File.Exists(Path.Combine(Original, "a.txt"))))
+            AssertNewFileMoves(Run, Original, Target)
         End Using
     End Sub
 
