@@ -8,13 +8,14 @@ Public Class FolderTests
     End Function
 
     ''' <summary>
-    ''' An installer that puts a shortcut Game.lnk with its own argument on the desktop. It writes
-    ''' the file beside and moves it in whole: Mono locks no file against another process, so the
-    ''' program would not wait for a half-written one.
+    ''' An installer that puts a shortcut Game.lnk with its own argument on the desktop. Like a real
+    ''' one it takes a moment first: Mono's watcher misses a file made right as it is armed. It
+    ''' writes the file beside and moves it in whole: Mono locks no file against another process,
+    ''' so the program would not wait for a half-written one.
     ''' </summary>
     Private Function NewInstaller(ByVal Run As ProgramRun) As String
         Dim Installer As String = Path.Combine(Run.Root, "setup.sh")
-        File.WriteAllText(Installer, "#!/bin/sh" & vbLf & "printf 'TargetPath=/opt/game/game\nArguments=%s\nWorkingDirectory=/opt/game\nIconLocation=/opt/game/game.ico,0\n' ""$1"" > Game.lnk" & vbLf & _
+        File.WriteAllText(Installer, "#!/bin/sh" & vbLf & "sleep 1" & vbLf & "printf 'TargetPath=/opt/game/game\nArguments=%s\nWorkingDirectory=/opt/game\nIconLocation=/opt/game/game.ico,0\n' ""$1"" > Game.lnk" & vbLf & _
             "mv Game.lnk '" & Run.Desktop & "'" & vbLf)
         Process.Start("chmod", "+x " & Installer).WaitForExit()
         Return Installer
@@ -85,6 +86,7 @@ Public Class FolderTests
             Run.Start("-start")
             Run.Answer()
             ProgramRun.WaitWindow("Folder/Shortcut Organizer")
+            Threading.Thread.Sleep(1000)
             AssertNewFileMoves(Run, Original, Target)
         End Using
     End Sub
