@@ -113,6 +113,7 @@ Public Class FolderTests
         Using Run As New ProgramRun
             Run.Start("-toolbar /bin/true args")
             Run.Answer()
+            Assert.NotEqual("", ProgramRun.WaitWindow("ShortcutOrganizer"))
             Run.Answer()
             Assert.True(Run.Proc.WaitForExit(20000))
         End Using
