@@ -21,13 +21,16 @@ Public Class WshShortcut
         FullName = PathLink
         If System.IO.File.Exists(PathLink) Then
             For Each Line As String In System.IO.File.ReadAllLines(PathLink)
-                Dim Value As String = Line.Substring(Line.IndexOf("=") + 1)
-                Select Case Line.Substring(0, Math.Max(Line.IndexOf("="), 0))
-                    Case "TargetPath" : TargetPath = Value
-                    Case "Arguments" : Arguments = Value
-                    Case "WorkingDirectory" : WorkingDirectory = Value
-                    Case "IconLocation" : IconLocation = Value
-                End Select
+                Dim Pos As Integer = Line.IndexOf("=")
+                If Pos > 0 Then
+                    Dim Value As String = Line.Substring(Pos + 1)
+                    Select Case Line.Substring(0, Pos)
+                        Case "TargetPath" : TargetPath = Value
+                        Case "Arguments" : Arguments = Value
+                        Case "WorkingDirectory" : WorkingDirectory = Value
+                        Case "IconLocation" : IconLocation = Value
+                    End Select
+                End If
             Next
         End If
         ' A shortcut that names no icon file gives ",0", as the Script Host does.
