@@ -225,7 +225,7 @@ Public Class Form1
     End Sub
 
     ''' <summary>
-    ''' CreateShortcut on an existing .lnk loads it, and Save writes it back. The result is
+    ''' CreateShortcut on an existing .lnk loads it; nothing is written back. The result is
     ''' late-bound, so callers get an Object.
     ''' </summary>
     Public Function GetTargetPath(ByVal FileName As String)
@@ -233,28 +233,24 @@ Public Class Form1
         Obj = CreateObject("WScript.Shell")
         Lnk = Obj.CreateShortcut(FileName)
         GetTargetPath = Lnk.targetpath
-        Lnk.Save()
     End Function
     Public Function GetTargetIcon(ByVal FileName As String)
         Dim Obj, Lnk
         Obj = CreateObject("WScript.Shell")
         Lnk = Obj.CreateShortcut(FileName)
         GetTargetIcon = Lnk.iconlocation
-        Lnk.Save()
     End Function
     Public Function GetTargetWorkingDir(ByVal FileName As String)
         Dim Obj, Lnk
         Obj = CreateObject("WScript.Shell")
         Lnk = Obj.CreateShortcut(FileName)
         GetTargetWorkingDir = Lnk.WorkingDirectory
-        Lnk.Save()
     End Function
     Public Function GetTargetArgs(ByVal FileName As String)
         Dim Obj, Lnk
         Obj = CreateObject("WScript.Shell")
         Lnk = Obj.CreateShortcut(FileName)
         GetTargetArgs = Lnk.arguments
-        Lnk.Save()
     End Function
     Private Sub FileSystemWatcher1_Created(ByVal sender As Object, ByVal e As System.IO.FileSystemEventArgs) Handles FileSystemWatcher1.Created
         ' Any runtime error in this handler skips to the next statement instead of stopping it, so

@@ -11,14 +11,12 @@ Public Class WshShell
 End Class
 
 Public Class WshShortcut
-    Private FullName As String
     Public TargetPath As String = ""
     Public Arguments As String = ""
     Public WorkingDirectory As String = ""
     Public IconLocation As String = ""
 
     Public Sub New(ByVal PathLink As String)
-        FullName = PathLink
         If System.IO.File.Exists(PathLink) Then
             For Each Line As String In System.IO.File.ReadAllLines(PathLink)
                 Dim Pos As Integer = Line.IndexOf("=")
@@ -35,10 +33,5 @@ Public Class WshShortcut
         End If
         ' A shortcut that names no icon file gives ",0", as the Script Host does.
         If IconLocation = "" Then IconLocation = ",0"
-    End Sub
-
-    Public Sub Save()
-        System.IO.File.WriteAllLines(FullName, New String() {"TargetPath=" & TargetPath, _
-            "Arguments=" & Arguments, "WorkingDirectory=" & WorkingDirectory, "IconLocation=" & IconLocation})
     End Sub
 End Class
