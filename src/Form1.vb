@@ -301,7 +301,7 @@ Public Class Form1
                         ' Scans forward from the third line after Target= to the entry's first
                         ' Title= line.
                         Do Until Match = True
-                            If List1(i + i2).Substring(0, 6) = "Title=" Then
+                            If List1(i + i2).StartsWith("Title=") Then
                                 ' The title is the shortcut's file name less ".lnk", e.g.
                                 ' "C:\Desk\Game.lnk" gives "Game".
                                 Dim Title As String = strOriginalFile.Substring(strOriginalFile.LastIndexOf("\") + 1, strOriginalFile.Length - strOriginalFile.LastIndexOf("\") - 1)
@@ -315,16 +315,16 @@ Public Class Form1
                         Dim Match2 As Boolean = False
                         Dim ICONDIR As String
                         Do Until Match2 = True
-                            If List1(i + i2).Substring(0, 6) = "Image=" Then
+                            If List1(i + i2).StartsWith("Image=") Then
                                 ICONDIR = GetTargetIcon(strOriginalFile)
                                 ' An IconLocation of ",0" means the shortcut names no icon file,
                                 ' so the target's own path is used.
                                 If ICONDIR = ",0" Then
                                     ICONDIR = "Image=" & GetTargetPath(strOriginalFile)
                                 Else
-                                    ' The last two characters are cut off the icon location, e.g.
+                                    ' The icon index is cut off the icon location, e.g.
                                     ' "C:\App\app.exe,0" gives "C:\App\app.exe".
-                                    ICONDIR = "Image=" & ICONDIR.Substring(0, ICONDIR.Length - 2)
+                                    ICONDIR = "Image=" & ICONDIR.Substring(0, ICONDIR.LastIndexOf(","))
                                 End If
                                 List1(i + i2) = ICONDIR
                                 Match2 = True
