@@ -117,8 +117,8 @@ Public Class Form1
             FileSystemWatcher1.EnableRaisingEvents = True
         ElseIf CommandArgs = "-toolbar" Or CommandArgs = "-toolbar2" Or CommandArgs = "-toolbar3" Or CommandArgs = "-toolbar4" Then
 
-            ' Only the first toolbar folder is checked here, for all four toolbar arguments.
-            If ToolbarFolder = "" Then
+            ' The first toolbar folder must be set for all four toolbar arguments, and the chosen one too.
+            If ToolbarFolder = "" Or (CommandArgs = "-toolbar2" And ToolbarFolder2 = "") Or (CommandArgs = "-toolbar3" And ToolbarFolder3 = "") Or (CommandArgs = "-toolbar4" And ToolbarFolder4 = "") Then
                 MsgBox("You must setup a toolbar folder prior to running with these arguments")
                 ' TerminateMe never returns, so nothing below runs after this.
                 TerminateMe()
@@ -383,10 +383,13 @@ Public Class Form1
             ' Copy then delete acts as a move. A file of the same name in the target folder is
             ' overwritten.
             System.IO.File.Copy(strOriginalFile, strTargetFile, True)
-            Do Until (GetFileSize(strTargetFile) = GetFileSize(strOriginalFile))
+            ' A failed copy leaves the original where it is.
+            If Err.Number = 0 Then
+                Do Until (GetFileSize(strTargetFile) = GetFileSize(strOriginalFile))
 
-            Loop
-            File.Delete(strOriginalFile)
+                Loop
+                File.Delete(strOriginalFile)
+            End If
             If CommandArgs = "-toolbar" Or CommandArgs = "-toolbar2" Or CommandArgs = "-toolbar3" Or CommandArgs = "-toolbar4" Then
                 Dim MyLoc As System.IO.DirectoryInfo = New System.IO.DirectoryInfo(TargetFolder)
                 ' In toolbar mode, the placeholder shortcut is deleted once the real one is in

@@ -78,15 +78,19 @@ Public Class FolderTests
     End Sub
 
     <Fact>
-    Public Sub StartArgumentMovesANewFile()
+    Public Sub StartArgumentMovesANewFileAndKeepsOneItCannotCopy()
         Using Run As New ProgramRun
             Dim Original As String = NewFolder(Run, "original")
-            Dim Target As String = NewFolder(Run, "target")
+            Dim Target As String = Path.Combine(Run.Root, "target")
             Run.WriteSettings(Original, Target, "", "", "", "", "")
             Run.Start("-start")
             Run.Answer()
             ProgramRun.WaitWindow("Folder/Shortcut Organizer")
             Threading.Thread.Sleep(1000)
+            File.WriteAllText(Path.Combine(Original, "kept.txt"), "kept")
+            Threading.Thread.Sleep(2000)
+            Assert.True(File.Exists(Path.Combine(Original, "kept.txt")))
+            Directory.CreateDirectory(Target)
             AssertNewFileMoves(Run, Original, Target)
         End Using
     End Sub
@@ -109,14 +113,18 @@ Public Class FolderTests
     End Sub
 
     <Fact>
-    Public Sub ToolbarWithoutAToolbarFolderShowsAMessageAndEnds()
-        Using Run As New ProgramRun
-            Run.Start("-toolbar /bin/true args")
-            Run.Answer()
-            Assert.NotEqual("", ProgramRun.WaitWindow("ShortcutOrganizer"))
-            Run.Answer()
-            Assert.True(Run.Proc.WaitForExit(20000))
-        End Using
+    Public Sub ToolbarWithoutItsToolbarFolderShowsAMessageAndEnds()
+        For Each Arguments As String In {"-toolbar", "-toolbar2"}
+            Using Run As New ProgramRun
+                ' Toolbar folder 1 is set only for -toolbar2, whose own folder is unset.
+                Run.WriteSettings("", "", "", If(Arguments = "-toolbar2", NewFolder(Run, "toolbar"), ""), "", "", "")
+                Run.Start(Arguments & " /bin/true args")
+                Run.Answer()
+                Assert.NotEqual("", ProgramRun.WaitWindow("ShortcutOrganizer"))
+                Run.Answer()
+                Assert.True(Run.Proc.WaitForExit(20000))
+            End Using
+        Next
     End Sub
 
     <Fact>
