@@ -397,9 +397,9 @@ Public Class Form1
                 ' whose arguments match this run's exactly.
                 Dim MyFiles() As System.IO.FileInfo = MyLoc.GetFiles("*.lnk")
                 For Each fFile As System.IO.FileInfo In MyFiles
-                    Dim strTest = GetTargetPath(TargetFolder & "\" & fFile.Name)
-                    Dim strTest2 As Object = Process.GetCurrentProcess.MainModule.FileName
-                    If strTest.substring(strTest.length - strTest2.length, strTest2.length) = strTest2 Then
+                    Dim strLinkTarget = GetTargetPath(TargetFolder & "\" & fFile.Name)
+                    Dim strExePath As String = Process.GetCurrentProcess.MainModule.FileName
+                    If strLinkTarget.Substring(strLinkTarget.Length - strExePath.Length, strExePath.Length) = strExePath Then
                         If GetTargetArgs(TargetFolder & "\" & fFile.Name) = CommandArgs & " """ & InstallLocation & """ """ & InstallArgs & """" Then
                             fFile.Delete()
                         End If
